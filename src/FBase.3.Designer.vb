@@ -1,0 +1,67 @@
+Partial Class FBase
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DGVFrFix As System.Windows.Forms.DataGridView
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents DGVFrVar As System.Windows.Forms.DataGridView
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents LEvaluation As System.Windows.Forms.Label
+    Friend WithEvents CBBourse As System.Windows.Forms.ComboBox
+    Friend WithEvents CBDevise As System.Windows.Forms.ComboBox
+    Friend WithEvents TBValeur As System.Windows.Forms.TextBox
+    Friend WithEvents TBTotalTitreDev As System.Windows.Forms.TextBox
+    Friend WithEvents TBCoutChangeTitre As System.Windows.Forms.TextBox
+    Friend WithEvents TBCourtageTitreEuro As System.Windows.Forms.TextBox
+    Friend WithEvents TBTotalFrFixDev As System.Windows.Forms.TextBox
+    Friend WithEvents TBCoursDevTitre As System.Windows.Forms.TextBox
+    Friend WithEvents TBBourseEstimation As System.Windows.Forms.TextBox
+    Friend WithEvents TBQte As System.Windows.Forms.TextBox
+    Friend WithEvents BRecalcule As System.Windows.Forms.Button
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TBTotalTitreEuro As System.Windows.Forms.TextBox
+    Friend WithEvents LDev1 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents TBTauxCourtage As System.Windows.Forms.TextBox
+    Friend WithEvents LNet As System.Windows.Forms.Label
+    Friend WithEvents TBNet As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents LDev2 As System.Windows.Forms.Label
+    Friend WithEvents TBFraisSuppl As System.Windows.Forms.TextBox
+    Friend WithEvents TBTauxChange As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents LDev3 As System.Windows.Forms.Label
+    Friend WithEvents CBCourtier As System.Windows.Forms.ComboBox
+    Friend WithEvents TBCoutChangeFrFix As System.Windows.Forms.TextBox
+    Friend WithEvents TBTotalFrFixEuro As System.Windows.Forms.TextBox
+    Friend WithEvents TBCoursDevFrFix As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents LLot As System.Windows.Forms.Label
+    Friend WithEvents GRProfit As System.Windows.Forms.GroupBox
+    Friend WithEvents TBProfit As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TBNetAch As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents TBValPrec As System.Windows.Forms.TextBox
+    Friend WithEvents LBDatePrec As System.Windows.Forms.Label
+    Friend WithEvents TBenef As System.Windows.Forms.TextBox
+
+End Class
