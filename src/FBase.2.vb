@@ -218,9 +218,13 @@ Partial Public Class FBase
         FichierALire.Dispose()
         DTTDevise.AcceptChanges()
 
+        ' Mono throws in CalculateColumnCellWidth when a grid with its new-row line is bound: bind
+        ' without that line, then give it back.
+        DGVFrFix.AllowUserToAddRows = False : DGVFrVar.AllowUserToAddRows = False : DGVDev.AllowUserToAddRows = False
         DGVFrFix.DataSource = DTTBourse
         DGVFrVar.DataSource = DTTCourtier
         DGVDev.DataSource = DTTDevise
+        DGVFrFix.AllowUserToAddRows = True : DGVFrVar.AllowUserToAddRows = True : DGVDev.AllowUserToAddRows = True
 
         CBBourse.DataSource = DTTBourse
         ' Column 0 of each table is the name shown in the matching combo box.

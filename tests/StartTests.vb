@@ -1,0 +1,28 @@
+Public Class StartTests
+    <Fact>
+    Sub Start_ReadsListParametersAndBacksThemUp()
+        Using F = Open()
+            Assert.Equal("Suivi de titres", F.Text)
+            Assert.Equal(0, Shown)
+            Assert.Equal(4, F.DGVLista.Rows.Count)
+            Assert.Equal("Gamma", Cell(F, 2, "Titre"))
+            Assert.Equal("Euronext", F.DGVFrFix.Rows(0).Cells(0).Value)
+            Assert.Equal("Banque", F.DGVFrVar.Rows(0).Cells(0).Value)
+            Assert.Equal("EUR", F.DGVDev.Rows(0).Cells(0).Value)
+            Assert.Equal("Banque", F.CBCourtier.Text)
+            For Each Name In {"Liste", "ParamFrFix", "ParamFrVar", "ParamDev"}
+                Assert.Single(Directory.GetFiles(Path.Combine(Folder, "Datos"), Name & ".csv_????_??_??_??_??.TXT"))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Start_WithoutParamProg_WarnsThenUsesLotOf1000()
+        Using F = Open(Skip:="ParamProg.csv")
+            Assert.Equal(1, Shown)
+            Pick(F, 0)
+            Assert.Equal("10", F.TBQte.Text)
+            Assert.Contains("1000", F.LLot.Text)
+        End Using
+    End Sub
+End Class
