@@ -51,12 +51,13 @@ Partial Public Class FBase
         Nom = TBNom.Text
         For Index As Integer = 0 To Lista.Rows.Count - 1
             ' Duplicates are matched on the exact Titre text. Yes hands over to the update
-            ' handler; No returns focus to the name.
+            ' handler on the title found; No returns focus to the name.
             If Lista.Rows(Index)("Titre") = Nom Then
                 If MessageBox.Show("Le titre " & Nom & " existe déjà." & Chr(13) &
                                 "Faire sa mise à jour <Oui> ? " & Chr(13) &
                                 "ou corriger l'encodage <Non> ? ", "Attention",
                                 MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
+                    IndexActuel = Index
                     BMaJTitre_Click(Me, Nothing)
                     Exit Sub
                 Else

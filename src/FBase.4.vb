@@ -156,9 +156,10 @@ Partial Public Class FBase
             If MessageBox.Show("Supprimer " & Lista.Rows(IndexActuel).Item("Titre") & " ? ", "Attention", MessageBoxButtons.YesNo) = DialogResult.No Then
                 Exit Sub
             End If
-            ' Removing a grid row raises RowsRemoved, which clears the selection once loading is
+            ' Deleting the row from Lista, not DGVLista.Rows.RemoveAt, which under Mono leaves it in
+            ' Lista. The grid still raises RowsRemoved, which clears the selection once loading is
             ' complete. The early exit skips the scroll and refresh for the removed index.
-            DGVLista.Rows.RemoveAt(IndexActuel)
+            Lista.Rows(IndexActuel).Delete()
             Lista.AcceptChanges()
             ExisteModif = True
             Exit Sub
@@ -249,7 +250,9 @@ Partial Public Class FBase
         Dim cellStyle As DataGridViewCellStyle
         If CHKColor.Checked Then
             For I As Integer = 0 To DGVLista.Rows.Count - 1
-                cellStyle = DGVLista.Rows(I).DefaultCellStyle
+                ' Under Mono the rows can share one style once RowTemplate was read: each gets its own.
+                cellStyle = New DataGridViewCellStyle(DGVLista.Rows(I).DefaultCellStyle)
+                DGVLista.Rows(I).DefaultCellStyle = cellStyle
                 ' Column 4 holds the status code. A code outside -3 to 3 leaves that row's style
                 ' as it was.
                 Select Case DGVLista.Item(4, I).Value
@@ -283,6 +286,8 @@ Partial Public Class FBase
                 DGVLista.Rows(I).DefaultCellStyle.ForeColor = Color.Black   ''Default
             Next
         End If
+        ' Mono repaints the new colours only when told to.
+        DGVLista.Invalidate()
     End Sub
     Private Sub LBourse_Click(sender As Object, e As EventArgs) Handles LBourse.Click
         ' A value not found in the list falls back to the first entry.

@@ -40,8 +40,17 @@ Module Harness
         Return Path.Combine(Folder, "Datos", Name)
     End Function
 
+    ' Raises an event that has no PerformClick through the control's protected On... method.
+    Sub Raise(Target As Control, Name As String, Args As EventArgs)
+        Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
     Sub Pick(Form As FBase, Row As Integer)
-        Form.DGVLista.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.DGVLista, {New DataGridViewCellEventArgs(0, Row)})
+        Raise(Form.DGVLista, "OnCellClick", New DataGridViewCellEventArgs(0, Row))
+    End Sub
+
+    Sub Key(Form As FBase, Pressed As Keys)
+        Raise(Form.TBValAct, "OnKeyUp", New KeyEventArgs(Pressed))
     End Sub
 
     Function Cell(Form As FBase, Row As Integer, Column As String) As String
