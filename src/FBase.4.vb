@@ -161,6 +161,8 @@ Partial Public Class FBase
             ' complete. The early exit skips the scroll and refresh for the removed index.
             Lista.Rows(IndexActuel).Delete()
             Lista.AcceptChanges()
+            ' Mono rebuilds every grid row on AcceptChanges, losing colours and selection: redo both.
+            BClearDGVSelection_Click(Me, Nothing)
             ExisteModif = True
             Exit Sub
         Else

@@ -18,10 +18,12 @@ Public Class MendTests
     <Fact>
     Sub Delete_Yes_RemovesTitleFromListAndSavedFile()
         Using F = Open()
+            F.CHKColor.Checked = True
             Pick(F, 1)
             Answers.Enqueue(DialogResult.Yes)
             Key(F, Keys.Delete)
             Assert.Equal(3, F.DGVLista.Rows.Count)
+            Assert.Equal(Color.LightBlue, F.DGVLista.Rows(1).DefaultCellStyle.BackColor)
             F.BRegistrarDatos.PerformClick()
             Dim Saved = File.ReadAllLines(Data("Liste.csv"))
             Assert.Equal(4, Saved.Length)
