@@ -6,13 +6,15 @@
 ''' </summary>
 Module Harness
     Public Const Header As String = "Titre;Sigle;Bourse;Code;Etat;ValAch;DateAch;VMin;VMax;K_Inf;K_Sup;DateAct;ValAct;LimiteInf;B_Act;PrvAchN;Min1An;Max1An;PrvAchX;Devise"
-    ' Alpha (-1) buys at 60, extra level 66; Beta (1) and Gamma (2) are held; Delta (0).
+    ' Alpha (-1) buys at 60, extra level 66; Beta (1), Gamma (2), Delta (0) and Epsilon (3, in USD) are held.
     Public ReadOnly Rows As String() = {
         "Alpha;ALP;Euronext;A1;-1;100,000;01/01/2026;100,000;100,000;-10;20;01/01/2026;100,000;90,00;0,0%;60,00;50,00;150,00;66,00;EUR",
         "Beta;BET;Euronext;B1;1;100,000;01/01/2026;95,000;110,000;-10;20;01/01/2026;105,000;90,00;5,0%;0,00;0,00;0,00;0,00;EUR",
         "Gamma;GAM;Euronext;C1;2;100,000;01/01/2026;100,000;130,000;-10;20;01/01/2026;130,000;117,00;30,0%;0,00;0,00;0,00;0,00;EUR",
-        "Delta;DEL;Euronext;D1;0;100,000;01/01/2026;100,000;100,000;-10;20;01/01/2026;100,000;90,00;0,0%;0,00;0,00;0,00;0,00;EUR"}
-    Public Answers As New Queue(Of DialogResult)
+        "Delta;DEL;Euronext;D1;0;100,000;01/01/2026;100,000;100,000;-10;20;01/01/2026;100,000;90,00;0,0%;0,00;0,00;0,00;0,00;EUR",
+        "Epsilon;EPS;Euronext;E1;3;100,000;01/01/2026;80,000;100,000;-10;20;01/01/2026;85,000;77,00;-15,0%;0,00;0,00;0,00;0,00;USD"}
+    ' A DialogResult answers a message box; a String is typed as the file name of a file dialog.
+    Public Answers As New Queue(Of Object)
     Public Shown As Integer
     Public Folder As String
     Private WithEvents Ticker As Timer
@@ -25,6 +27,8 @@ Module Harness
             If Path.GetFileName(F) <> Skip Then File.Copy(F, Data(Path.GetFileName(F)))
         Next
         File.WriteAllLines(Data("Liste.csv"), {Header}.Concat(If(Liste, Rows)))
+        File.AppendAllText(Data("ParamDev.csv"), "USD;1,1" & vbLf)
+        File.AppendAllText(Data("ParamFrVar.csv"), "Autre;1;1" & vbLf)
         Environment.CurrentDirectory = Folder
         Answers.Clear()
         Shown = 0
@@ -62,7 +66,13 @@ Module Harness
             If TypeOf Box Is FBase OrElse Not Box.Modal OrElse Box Is Answered Then Continue For
             Answered = Box
             Shown += 1
-            Box.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            Dim Answer As Object = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            If TypeOf Answer Is String Then
+                Box.ActiveControl.Text = Answer
+                CType(Box.AcceptButton, Button).PerformClick()
+            Else
+                Box.DialogResult = Answer
+            End If
         Next
     End Sub
 End Module

@@ -7,7 +7,7 @@ Public Class MendTests
                 F.TBValAch.Text = "120" : F.TBK_Inf.Text = "10" : F.TBK_Sup.Text = "20"
                 Answers.Enqueue(Answer)
                 F.BAjout.PerformClick()
-                Assert.Equal(4, F.DGVLista.Rows.Count)
+                Assert.Equal(5, F.DGVLista.Rows.Count)
                 Assert.Equal(If(Answer = DialogResult.Yes, "120,000", "100,000"), Cell(F, 2, "ValAch"))
                 Assert.Equal("100,000", Cell(F, 0, "ValAch"))
             Next
@@ -22,11 +22,11 @@ Public Class MendTests
             Pick(F, 1)
             Answers.Enqueue(DialogResult.Yes)
             Key(F, Keys.Delete)
-            Assert.Equal(3, F.DGVLista.Rows.Count)
+            Assert.Equal(4, F.DGVLista.Rows.Count)
             Assert.Equal(Color.LightBlue, F.DGVLista.Rows(1).DefaultCellStyle.BackColor)
             F.BRegistrarDatos.PerformClick()
             Dim Saved = File.ReadAllLines(Data("Liste.csv"))
-            Assert.Equal(4, Saved.Length)
+            Assert.Equal(5, Saved.Length)
             Assert.DoesNotContain(Saved, Function(L) L.StartsWith("Beta;"))
         End Using
     End Sub

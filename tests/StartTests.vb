@@ -4,7 +4,7 @@ Public Class StartTests
         Using F = Open()
             Assert.Equal("Suivi de titres", F.Text)
             Assert.Equal(0, Shown)
-            Assert.Equal(4, F.DGVLista.Rows.Count)
+            Assert.Equal(5, F.DGVLista.Rows.Count)
             Assert.Equal("Gamma", Cell(F, 2, "Titre"))
             Assert.Equal("Euronext", F.DGVFrFix.Rows(0).Cells(0).Value)
             Assert.Equal("Banque", F.DGVFrVar.Rows(0).Cells(0).Value)
