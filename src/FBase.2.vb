@@ -238,6 +238,14 @@ Partial Public Class FBase
     End Sub
 
     Private Sub SauveParametre()
+        ' Under Mono a row typed in a grid's new-row line stays pending, behind an empty row that
+        ' the grid adds first: commit the one and drop the other.
+        For Each Table In {DTTBourse, DTTCourtier, DTTDevise}
+            BindingContext(Table).EndCurrentEdit()
+            For Each Row In Table.Select().Where(Function(R) R.ItemArray.All(Function(V) IsDBNull(V)))
+                Table.Rows.Remove(Row)
+            Next
+        Next
         ' #### SAUVE BOURSE
         FichierAEcrire = New StreamWriter(NombreFicherParamFrFix, False, Encoding.Default)
         LineaTMP = ""

@@ -156,13 +156,15 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub EditParameters_CellsAreKeptAndSaved()
+    Sub EditParameters_CellAndNewRow_AreSaved()
         Using F = Open()
             F.DGVFrFix.Rows(0).Cells(2).Value = "8"
-            F.DGVDev.Rows(1).Cells(1).Value = "1,2"
+            F.DGVDev.CurrentCell = F.DGVDev.Rows(F.DGVDev.NewRowIndex).Cells(0)
+            F.DGVDev.CurrentCell.Value = "GBP"
+            F.DGVDev.CurrentRow.Cells(1).Value = "1,2"
             F.BRegistrarDatos.PerformClick()
             Assert.Equal("Euronext;EUR;8;9,5;14,5;", File.ReadAllLines(Data("ParamFrFix.csv"))(1))
-            Assert.Equal("USD;1,2", File.ReadAllLines(Data("ParamDev.csv"))(2))
+            Assert.Equal({"Devise;Cours", "EUR;1", "USD;1,1", "GBP;1,2"}, File.ReadAllLines(Data("ParamDev.csv")))
         End Using
     End Sub
 
