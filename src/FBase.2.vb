@@ -547,7 +547,8 @@ Partial Public Class FBase
         Fichero = TBFichDatos.Text
 
         DialogoVentana.Title = "Datos"
-        DialogoVentana.Filter = "CSV|*.CSV|TXT|*.TXT"
+        ' Mono matches the patterns case-sensitively, so the lower-case one lists Liste.csv there.
+        DialogoVentana.Filter = "CSV|*.CSV;*.csv|TXT|*.TXT"
         DialogoVentana.CheckFileExists = True
         DialogoVentana.InitialDirectory = Carpeta
 
