@@ -156,9 +156,8 @@ Partial Public Class FBase
             If MessageBox.Show("Supprimer " & Lista.Rows(IndexActuel).Item("Titre") & " ? ", "Attention", MessageBoxButtons.YesNo) = DialogResult.No Then
                 Exit Sub
             End If
-            ' Deleting the row from Lista, not DGVLista.Rows.RemoveAt, which under Mono leaves it in
-            ' Lista. The grid still raises RowsRemoved, which clears the selection once loading is
-            ' complete. The early exit skips the scroll and refresh for the removed index.
+            ' The row is deleted from Lista: under Mono DGVLista.Rows.RemoveAt left it there. The grid
+            ' still raises RowsRemoved, which clears the selection once loading is complete. The early exit skips the scroll and refresh for the removed index.
             Lista.Rows(IndexActuel).Delete()
             Lista.AcceptChanges()
             ' Mono rebuilds every grid row on AcceptChanges, losing colours and selection: redo both.
