@@ -20,13 +20,13 @@ Module Harness
     Private WithEvents Ticker As Timer
     Private Answered As Form
 
-    Function Open(Optional Liste As String() = Nothing, Optional Skip As String = Nothing) As FBase
+    Function Open(Optional Skip As String = Nothing) As FBase
         Folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Path.Combine(Folder, "Datos"))
         For Each F In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Datos"), "*.csv")
             If Path.GetFileName(F) <> Skip Then File.Copy(F, Data(Path.GetFileName(F)))
         Next
-        File.WriteAllLines(Data("Liste.csv"), {Header}.Concat(If(Liste, Rows)))
+        File.WriteAllLines(Data("Liste.csv"), {Header}.Concat(Rows))
         File.AppendAllText(Data("ParamDev.csv"), "USD;1,1" & vbLf)
         File.AppendAllText(Data("ParamFrVar.csv"), "Autre;1;1" & vbLf)
         Environment.CurrentDirectory = Folder
