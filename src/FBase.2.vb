@@ -149,6 +149,10 @@ Partial Public Class FBase
             Exit Sub
         End If
 
+        ' Under Mono a grid's new-row line leaves a pending row that makes Charger show it short.
+        For Each Table In {DTTBourse, DTTCourtier, DTTDevise}
+            If Not Table Is Nothing Then BindingContext(Table).CancelCurrentEdit()
+        Next
         BorrarParametros()
 
         If IO.File.Exists(NombreFicherParamFrFix) Then

@@ -169,6 +169,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub EditParameters_NewRowLineThenCharger_GridShowsEveryRow()
+        Using F = Open()
+            F.DGVDev.CurrentCell = F.DGVDev.Rows(1).Cells(1)
+            F.DGVDev.CurrentCell = F.DGVDev.Rows(F.DGVDev.NewRowIndex).Cells(0)
+            F.BCargarDatos.PerformClick()
+            Assert.Equal({"EUR", "USD"}, Enumerable.Range(0, F.DGVDev.NewRowIndex).Select(Function(I) F.DGVDev.Rows(I).Cells(0).Value))
+        End Using
+    End Sub
+
+    <Fact>
     Sub Save_WritesListAndParametersBackHeaderFirst()
         Using F = Open()
             Pick(F, 3)
