@@ -313,6 +313,8 @@ Partial Public Class FBase
         ' Each table is checked for Nothing before GetChanges. Changes are only reported since the
         ' last AcceptChanges, which load and save both call, so only user edits trigger the
         ' prompt.
+        ' Under Mono a click on the list's current row leaves an edit open that GetChanges misses.
+        If Not Lista Is Nothing Then BindingContext(Lista).EndCurrentEdit()
         If (Not Lista Is Nothing AndAlso Not Lista.GetChanges Is Nothing) Or (Not DTTBourse Is Nothing AndAlso Not DTTBourse.GetChanges Is Nothing) Or (Not DTTCourtier Is Nothing AndAlso Not DTTCourtier.GetChanges Is Nothing) Or (Not DTTDevise Is Nothing AndAlso Not DTTDevise.GetChanges Is Nothing) Or ExisteModif Then
             Select Case MessageBox.Show("Modifcations non sauvées." & vbCr & "Enregistrer maintenant ?", "Attention", MessageBoxButtons.YesNoCancel)
                 Case Is = DialogResult.Cancel

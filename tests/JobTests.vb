@@ -220,4 +220,20 @@ Public Class JobTests
             Assert.Equal("105,000", Cell(F, 3, "ValAct"))
         End Using
     End Sub
+
+    <Fact>
+    Sub Quit_WithAPriceOnTheFirstRowOnly_Asks()
+        Using F = Open()
+            ' Under Mono a click on row 0, current since the grid was bound, opens an edit on it.
+            Dim Spot = F.DGVLista.GetCellDisplayRectangle(0, 0, False)
+            Raise(F.DGVLista, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Spot.X + 3, Spot.Y + 3, 0))
+            Pick(F, 0)
+            F.TBDateAct.Text = "01/02/2026" : F.TBValAct.Text = "105"
+            F.BMaJValAct.PerformClick()
+            Answers.Enqueue(DialogResult.Cancel)
+            F.BFin.PerformClick()
+            Assert.Equal(1, Shown)
+            Assert.False(F.IsDisposed)
+        End Using
+    End Sub
 End Class
