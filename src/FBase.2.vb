@@ -249,6 +249,9 @@ Partial Public Class FBase
             For Each Row In Table.Select().Where(Function(R) R.ItemArray.All(Function(V) IsDBNull(V)))
                 Table.Rows.Remove(Row)
             Next
+            ' AcceptChanges runs before writing so rows deleted in the grid leave the table, as in
+            ' BRegistrarDatos_Click.
+            Table.AcceptChanges()
         Next
         ' #### SAUVE BOURSE
         FichierAEcrire = New StreamWriter(NombreFicherParamFrFix, False, Encoding.Default)

@@ -49,6 +49,12 @@ Module Harness
         Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
     End Sub
 
+    ' A mouse-down on a grid's cell, as a user's click makes it current.
+    Sub Press(Grid As DataGridView, Column As Integer, Row As Integer)
+        Dim Spot = Grid.GetCellDisplayRectangle(Column, Row, False)
+        Raise(Grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Spot.X + 3, Spot.Y + 3, 0))
+    End Sub
+
     Sub Pick(Form As FBase, Row As Integer)
         Raise(Form.DGVLista, "OnCellClick", New DataGridViewCellEventArgs(0, Row))
     End Sub

@@ -179,6 +179,18 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub EditParameters_RowDeletedInGridThenSauver_IsGoneFromItsFile()
+        Using F = Open()
+            File.AppendAllText(Data("ParamDev.csv"), "GBP;0,85" & vbLf)
+            F.BCargarDatos.PerformClick()
+            Press(F.DGVDev, 0, 2)
+            Raise(F.DGVDev, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+            F.BRegistrarDatos.PerformClick()
+            Assert.Equal({"Devise;Cours", "EUR;1", "USD;1,1"}, File.ReadAllLines(Data("ParamDev.csv")))
+        End Using
+    End Sub
+
+    <Fact>
     Sub Save_WritesListAndParametersBackHeaderFirst()
         Using F = Open()
             Pick(F, 3)
