@@ -242,8 +242,8 @@ Partial Public Class FBase
     End Sub
 
     Private Sub SauveParametre()
-        ' Under Mono a row typed in a grid's new-row line stays pending, behind an empty row that
-        ' the grid adds first: commit the one and drop the other.
+        ' A row that DGVFrFix_CellEnter adds stays pending until the grid leaves it, and empty when
+        ' the new-row line was only passed through: commit it and drop the empty ones.
         For Each Table In {DTTBourse, DTTCourtier, DTTDevise}
             BindingContext(Table).EndCurrentEdit()
             For Each Row In Table.Select().Where(Function(R) R.ItemArray.All(Function(V) IsDBNull(V)))
@@ -310,6 +310,13 @@ Partial Public Class FBase
         ExisteModif = False
         ' Saving also clears the grid selection, the same as after a load.
         BClearDGVSelection_Click(Me, Nothing)
+    End Sub
+
+    Private Sub DGVFrFix_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DGVFrFix.CellEnter, DGVFrVar.CellEnter, DGVDev.CellEnter
+        ' Mono's own new-row code cancels a row typed in the new-row line, or ends the program: the
+        ' table's new row is added here instead and the grid rebuilt on it.
+        Dim Gestion As CurrencyManager = BindingContext(sender.DataSource)
+        If e.RowIndex >= Gestion.Count Then Gestion.AddNew() : Gestion.Refresh()
     End Sub
 
     Private Sub BFin_Click(sender As Object, e As EventArgs) Handles BFin.Click

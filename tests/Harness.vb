@@ -55,6 +55,13 @@ Module Harness
         Raise(Grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Spot.X + 3, Spot.Y + 3, 0))
     End Sub
 
+    ' Types in the grid's current cell, then presses Key through the grid's own key handling.
+    Sub Type(Grid As DataGridView, Text As String, Pressed As Keys)
+        Grid.BeginEdit(True)
+        Grid.EditingControl.Text = Text
+        Grid.GetType().GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {Pressed})
+    End Sub
+
     Sub Pick(Form As FBase, Row As Integer)
         Raise(Form.DGVLista, "OnCellClick", New DataGridViewCellEventArgs(0, Row))
     End Sub

@@ -159,9 +159,9 @@ Public Class JobTests
     Sub EditParameters_CellAndNewRow_AreSaved()
         Using F = Open()
             F.DGVFrFix.Rows(0).Cells(2).Value = "8"
-            F.DGVDev.CurrentCell = F.DGVDev.Rows(F.DGVDev.NewRowIndex).Cells(0)
-            F.DGVDev.CurrentCell.Value = "GBP"
-            F.DGVDev.CurrentRow.Cells(1).Value = "1,2"
+            Press(F.DGVDev, 0, F.DGVDev.NewRowIndex)
+            Type(F.DGVDev, "GBP", Keys.Tab)
+            Type(F.DGVDev, "1,2", Keys.Enter)
             F.BRegistrarDatos.PerformClick()
             Assert.Equal("Euronext;EUR;8;9,5;14,5;", File.ReadAllLines(Data("ParamFrFix.csv"))(1))
             Assert.Equal({"Devise;Cours", "EUR;1", "USD;1,1", "GBP;1,2"}, File.ReadAllLines(Data("ParamDev.csv")))
