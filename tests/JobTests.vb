@@ -237,8 +237,7 @@ Public Class JobTests
     Sub Quit_WithAPriceOnTheFirstRowOnly_Asks()
         Using F = Open()
             ' Under Mono a click on row 0, current since the grid was bound, opens an edit on it.
-            Dim Spot = F.DGVLista.GetCellDisplayRectangle(0, 0, False)
-            Raise(F.DGVLista, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Spot.X + 3, Spot.Y + 3, 0))
+            Press(F.DGVLista, 0, 0)
             Pick(F, 0)
             F.TBDateAct.Text = "01/02/2026" : F.TBValAct.Text = "105"
             F.BMaJValAct.PerformClick()
