@@ -44,8 +44,9 @@ Module Harness
         Return Path.Combine(Folder, "Datos", Name)
     End Function
 
-    ' Raises an event that has no PerformClick through the control's protected On... method.
-    Sub Raise(Target As Control, Name As String, Args As EventArgs)
+    ' Raises an event that has no PerformClick through the control's protected On... method, or
+    ' passes a key to its protected key handling.
+    Sub Raise(Target As Control, Name As String, Args As Object)
         Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
     End Sub
 
@@ -59,7 +60,7 @@ Module Harness
     Sub Type(Grid As DataGridView, Text As String, Pressed As Keys)
         Grid.BeginEdit(True)
         Grid.EditingControl.Text = Text
-        Grid.GetType().GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {Pressed})
+        Raise(Grid, "ProcessDialogKey", Pressed)
     End Sub
 
     Sub Pick(Form As FBase, Row As Integer)
