@@ -415,6 +415,12 @@ Partial Public Class FBase
     Private Sub BCargarDatos_Click(sender As Object, e As EventArgs) Handles BCargarDatos.Click
         ' An empty path box stops the load, but the file actually read is NombreFicheroDatos.
         If TBFichDatos.Text = String.Empty Then Exit Sub
+        ' A missing list file leaves the old list as it was, as ChargeParametres does with its files.
+        If Not IO.File.Exists(NombreFicheroDatos) Then
+            MessageBox.Show("Fichier de données " & NombreFicheroDatos & " non trouvé.", "Attention")
+            BClearDGVSelection_Click(Me, Nothing)
+            Exit Sub
+        End If
         ' CARGAR FICHERO DE DATOS
         BorrarDatos()
         If IO.File.Exists(NombreFicheroDatos) Then
@@ -523,7 +529,8 @@ Partial Public Class FBase
     End Sub
 
     Private Sub BRegistrarDatos_Click(sender As Object, e As EventArgs) Handles BRegistrarDatos.Click
-        If TBFichDatos.Text = String.Empty Then Exit Sub
+        ' Lista is Nothing when no list file was found at load.
+        If TBFichDatos.Text = String.Empty Or Lista Is Nothing Then Exit Sub
         ' AcceptChanges runs before writing so rows deleted in the grid leave the collection. A
         ' row still in the Deleted state would throw when its values are read below.
         Lista.AcceptChanges()

@@ -39,7 +39,8 @@ Partial Public Class FBase
         AffichageEtat()
     End Sub
     Private Sub BAjout_Click(sender As Object, e As EventArgs) Handles BAjout.Click
-        If TBNom.Text = "" Or TBK_Inf.Text = "" Or TBK_Sup.Text = "" Or TBValAch.Text = "" Or TBBourse.Text = "" Or TBDevise.Text = "" Then Exit Sub
+        ' Lista is Nothing when no list file was found at load.
+        If Lista Is Nothing Or TBNom.Text = "" Or TBK_Inf.Text = "" Or TBK_Sup.Text = "" Or TBValAch.Text = "" Or TBBourse.Text = "" Or TBDevise.Text = "" Then Exit Sub
         If TBDateAch.Text = "" Then TBDateAch.Text = Now.ToShortDateString
         'Verifie si la bours et la devise existent
         Dim Nom As String

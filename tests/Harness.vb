@@ -26,7 +26,7 @@ Module Harness
         For Each F In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Datos"), "*.csv")
             If Path.GetFileName(F) <> Skip Then File.Copy(F, Data(Path.GetFileName(F)))
         Next
-        File.WriteAllLines(Data("Liste.csv"), {Header}.Concat(Rows))
+        If Skip <> "Liste.csv" Then File.WriteAllLines(Data("Liste.csv"), {Header}.Concat(Rows))
         File.AppendAllText(Data("ParamDev.csv"), "USD;1,1" & vbLf)
         File.AppendAllText(Data("ParamFrVar.csv"), "Autre;1;1" & vbLf)
         Environment.CurrentDirectory = Folder

@@ -25,4 +25,17 @@ Public Class StartTests
             Assert.Contains("1000", F.LLot.Text)
         End Using
     End Sub
+
+    <Fact>
+    Sub Start_WithoutListe_WarnsThenSauverAndAjouterDoNothing()
+        Using F = Open(Skip:="Liste.csv")
+            Assert.Equal(1, Shown)
+            Assert.Equal(0, F.DGVLista.Rows.Count)
+            F.BRegistrarDatos.PerformClick()
+            Assert.False(File.Exists(Data("Liste.csv")))
+            F.TBNom.Text = "Zeta" : F.TBBourse.Text = "Euronext" : F.TBDevise.Text = "EUR" : F.TBValAch.Text = "50" : F.TBK_Inf.Text = "10" : F.TBK_Sup.Text = "20"
+            F.BAjout.PerformClick()
+            Assert.Equal(0, F.DGVLista.Rows.Count)
+        End Using
+    End Sub
 End Class
