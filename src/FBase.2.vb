@@ -242,6 +242,9 @@ Partial Public Class FBase
     End Sub
 
     Private Sub SauveParametre()
+        ' The parameter tables are Nothing when their files were missing at load: there is nothing
+        ' of theirs to write.
+        If DTTBourse Is Nothing Then ExisteModif = False : Exit Sub
         ' A row that DGVFrFix_CellEnter adds stays pending until the grid leaves it, and empty when
         ' the new-row line was only passed through: commit it and drop the empty ones.
         For Each Table In {DTTBourse, DTTCourtier, DTTDevise}
@@ -455,8 +458,8 @@ Partial Public Class FBase
         Lista.AcceptChanges()
         ExisteModif = False
 
-        ' This indexes list columns 0 to 4 and fee column 5. The list file needs at least five
-        ' columns, and the parameters must have loaded for DGVFrFix to have any columns.
+        ' This indexes list columns 0 to 4 and, once the parameters have loaded, fee column 5. The
+        ' list file needs at least five columns.
         AligneTousLesDGVEtTextBox()
     End Sub
 
@@ -467,14 +470,17 @@ Partial Public Class FBase
         DGVLista.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DGVLista.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DGVLista.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        'DGVFrFix
-        DGVFrFix.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        DGVFrFix.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        DGVFrFix.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        'DGVFrVar
-        DGVFrVar.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        'DGVDev
-        DGVDev.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+        ' The parameter grids have no columns when their files were missing at load.
+        If Not DTTBourse Is Nothing Then
+            'DGVFrFix
+            DGVFrFix.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            DGVFrFix.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            DGVFrFix.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            'DGVFrVar
+            DGVFrVar.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            'DGVDev
+            DGVDev.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+        End If
 
         ' Il n'est pas permis d'ordonner la liste de courses par ordre alphabétique ou autre:
         ' cela réorganiserait les donnes dans la table entrainant la confusion dès l'utilisateur a
@@ -550,8 +556,7 @@ Partial Public Class FBase
         FichierAEcrire.Close()
         FichierAEcrire.Dispose()
 
-        ' The list is written first and the parameter tables after. SauveParametre needs all three
-        ' parameter tables to be loaded.
+        ' The list is written first and the parameter tables after, when their files were loaded.
         SauveParametre()
         BClearDGVSelection_Click(Me, Nothing)
     End Sub

@@ -128,6 +128,8 @@ Partial Public Class FBase
     ''' </summary>
     Private Function VerifieSiBourseEtDeviseExiste(Mode As Integer) As Integer
         'mode = 1 --> Devise; Mode = 2 --> Bourse
+        ' Without the parameter files nothing is checked, as the load's message says.
+        If DTTDevise Is Nothing Then Return 1
         Select Case Mode
             Case 1
                 Try
@@ -339,7 +341,8 @@ Partial Public Class FBase
         LDev3.Text = ""
     End Sub
     Private Sub AfficheEstimation(Quantite As Integer)
-        If IndexActuel < 0 Then
+        ' Without the parameter files no estimate can be made, as the load's message says.
+        If IndexActuel < 0 Or DTTBourse Is Nothing Then
             LEvaluation.Visible = False
             LLot.Visible = False
             Exit Sub

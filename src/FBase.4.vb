@@ -293,7 +293,7 @@ Partial Public Class FBase
     Private Sub LBourse_Click(sender As Object, e As EventArgs) Handles LBourse.Click
         ' A value not found in the list falls back to the first entry.
         Dim i As Integer = CBBourse.FindStringExact(TBBourse.Text)
-        If i < 0 Then
+        If i < 0 And CBBourse.Items.Count > 0 Then
             i = 0
         End If
         CBBourse.SelectedIndex = i
@@ -305,7 +305,7 @@ Partial Public Class FBase
     End Sub
     Private Sub LDevise_Click(sender As Object, e As EventArgs) Handles LDevise.Click
         Dim i As Integer = CBDevise.FindStringExact(TBDevise.Text)
-        If i < 0 Then
+        If i < 0 And CBDevise.Items.Count > 0 Then
             i = 0
         End If
         CBDevise.SelectedIndex = i

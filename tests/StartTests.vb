@@ -38,4 +38,22 @@ Public Class StartTests
             Assert.Equal(0, F.DGVLista.Rows.Count)
         End Using
     End Sub
+
+    ' The message says that no estimate is made and no exchange or currency checked.
+    <Fact>
+    Sub Start_WithoutAParameterFile_WarnsThenListJobsWorkWithoutEstimate()
+        Using F = Open(Skip:="ParamFrFix.csv")
+            Assert.Equal(1, Shown)
+            Pick(F, 0)
+            Assert.Equal("Alpha", F.TBNom.Text)
+            Assert.False(F.LEvaluation.Visible)
+            Raise(F.LBourse, "OnClick", EventArgs.Empty)
+            F.TBNom.Text = "Zeta" : F.TBBourse.Text = "NYSE" : F.TBDevise.Text = "GBP" : F.TBValAch.Text = "50" : F.TBK_Inf.Text = "10" : F.TBK_Sup.Text = "20"
+            F.BAjout.PerformClick()
+            Assert.Equal(1, Shown)
+            F.BRegistrarDatos.PerformClick()
+            Assert.Equal(7, File.ReadAllLines(Data("Liste.csv")).Length)
+            Assert.False(File.Exists(Data("ParamFrFix.csv")))
+        End Using
+    End Sub
 End Class
