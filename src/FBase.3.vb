@@ -400,8 +400,9 @@ Partial Public Class FBase
             GRProfit.Visible = True
         End If
         If Quantite = 0 Then
-            ' Integer division on the rounded price: 1000 \ 37 gives 27 shares.
-            Qte = LotMontant \ CLng(ValLot)
+            ' Integer division on the rounded price: 1000 \ 37 gives 27 shares. A price that rounds
+            ' to 0 is divided as it is: 1000 / 0,4 gives 2500.
+            Qte = If(CLng(ValLot) = 0, LotMontant / ValLot, LotMontant \ CLng(ValLot))
         Else
             Qte = Quantite
         End If
@@ -429,7 +430,7 @@ Partial Public Class FBase
         Dim TotEuTit As Single = ValAch * Qte
         Dim TotalTitreEuro As Single = TotEuTit / Cdtitre
         If Etat < 0 Then
-            TTit = TotalTitreDev * Cdtitre
+            TTit = TotalTitreDev / Cdtitre
         Else
             TTit = TotalTitreDev / Cdtitre
             TotalTitreEuro = TotEuTit / Cdtitre

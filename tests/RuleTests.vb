@@ -112,6 +112,21 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Sub Estimate_BuyInAnotherCurrency_IsConvertedToEuros_LotBelowHalfAnEuroIsSized()
+        Using F = Open()
+            Pick(F, 0)
+            F.TBDevise.Text = "USD"
+            F.BMaJTitre.PerformClick()
+            Assert.Equal("909,09", F.TBTotalTitreEuro.Text)
+            F.TBDateAct.Text = "01/02/2026" : F.TBValAct.Text = "0,4"
+            F.BMaJValAct.PerformClick()
+            Pick(F, 0)
+            Assert.Equal("2500", F.TBQte.Text)
+            Assert.Equal("909,09", F.TBTotalTitreEuro.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Sub Estimate_TotalBeyondTheLastTier_IsRefused()
         Using F = Open()
             Pick(F, 0)
