@@ -102,8 +102,8 @@ Partial Public Class FBase
         ' the purchase price and state 2 uses the high; state 3 keeps its stored limit.
         Select Case CInt(Lista.Rows(IndexActuel)("Etat"))
             Case Is < 2 : LimiteInf = Me.PointVirgule(TBValAch.Text) * K_Inf
-            Case 2 : LimiteInf = Lista.Rows(IndexActuel)("VMax") * K_Inf
-            Case 3 : LimiteInf = Lista.Rows(IndexActuel)("LimiteInf")
+            Case 2 : LimiteInf = Me.PointVirgule(Lista.Rows(IndexActuel)("VMax")) * K_Inf
+            Case 3 : LimiteInf = Me.PointVirgule(Lista.Rows(IndexActuel)("LimiteInf"))
         End Select
         Lista.Rows(IndexActuel)("Titre") = TBNom.Text
         Lista.Rows(IndexActuel)("Sigle") = TBSigle.Text
@@ -203,9 +203,9 @@ Partial Public Class FBase
         Dim VMin As Single = Me.PointVirgule(Lista.Rows(IndexActuel)("VMin"))
         Dim VMax As Single = Me.PointVirgule(Lista.Rows(IndexActuel)("VMax"))
         Dim ValLimiteInf As Single = ValAch * K_Inf
-        Dim PrevAchatN As Single = Lista.Rows(IndexActuel)("PrvAchN")
+        Dim PrevAchatN As Single = Me.PointVirgule(Lista.Rows(IndexActuel)("PrvAchN"))
         ' The 1.01 widens the extra buy level by 1%, so 66 becomes 66.66.
-        Dim PrevAchatX As Single = CSng(Lista.Rows(IndexActuel)("PrvAchX")) * 1.01
+        Dim PrevAchatX As Single = Me.PointVirgule(Lista.Rows(IndexActuel)("PrvAchX")) * 1.01
         Dim BenefAct As Single
         ' Negative states are buy-watch states and 0 to 3 are holding states. At or below the
         ' normal buy level gives -3, below the extra level (already raised by 1%) gives -2,
@@ -253,7 +253,7 @@ Partial Public Class FBase
                     ValLimiteInf = VMax * K_Inf
                 End If
             ' State 3 returns to buy-watch -1 on the next price update and keeps its stored limit.
-            Case 3 : ValLimiteInf = Lista.Rows(IndexActuel)("LimiteInf") : Etat = -1
+            Case 3 : ValLimiteInf = Me.PointVirgule(Lista.Rows(IndexActuel)("LimiteInf")) : Etat = -1
         End Select
         ' ElseIf: one price can lower VMin or raise VMax, never both.
         If ValAct < VMin Then
@@ -378,8 +378,8 @@ Partial Public Class FBase
         End If
         LDev2.Text = DTRBourse("DevFraisFix")
         Dim CdFrFix As Single = CSng(DTTDevise.Select("Devise = '" & DTRBourse("DevFraisFix") & "'")(0)("Cours"))
-        Dim ValAct As Single = CSng(Lista.Rows(IndexActuel)("ValAct"))
-        Dim ValAch As Single = CSng(Lista.Rows(IndexActuel)("ValAch"))
+        Dim ValAct As Single = PointVirgule(Lista.Rows(IndexActuel)("ValAct"))
+        Dim ValAch As Single = PointVirgule(Lista.Rows(IndexActuel)("ValAch"))
         ' CBCourtier.Text must match a broker row. Percentages are stored as whole numbers, so 0.5
         ' becomes 0.005.
         Dim pcCourtage As Single = DTTCourtier.Select("Courtier = '" & CBCourtier.Text & "'")(0)("%_Courtage") / 100
@@ -390,13 +390,13 @@ Partial Public Class FBase
             LLot.Text = "Lot par défaut de ± " & LotMontant & " Euros"
             LLot.Visible = True
             LNet.Text = "A payer"
-            ValLot = CSng(Lista.Rows(IndexActuel)("ValAct"))
+            ValLot = PointVirgule(Lista.Rows(IndexActuel)("ValAct"))
             GRProfit.Visible = False
         Else
             LEvaluation.Text = "VENDRE"
             LLot.Visible = False
             LNet.Text = "A recevoir"
-            ValLot = CSng(Lista.Rows(IndexActuel)("ValAch"))
+            ValLot = PointVirgule(Lista.Rows(IndexActuel)("ValAch"))
             GRProfit.Visible = True
         End If
         If Quantite = 0 Then

@@ -120,7 +120,7 @@ Partial Public Class FBase
     Private Sub TBValAct_KeyUp(sender As Object, e As KeyEventArgs) Handles TBValAct.KeyUp
         If e.KeyCode = Keys.Enter Then
             Dim NewValue As Single = PointVirgule(TBValAct.Text)
-            Dim OldValue As Single = Lista.Rows(IndexActuel).Item("ValAct")
+            Dim OldValue As Single = PointVirgule(Lista.Rows(IndexActuel).Item("ValAct"))
             If NewValue > 0 And OldValue > 0 And TBDateAct.Text <> String.Empty Then
                 ' A change of more than 10% needs confirmation. An old value of 20 and a new one
                 ' of 23 give 15%. The test runs only when both values are positive and a date is

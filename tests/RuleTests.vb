@@ -54,6 +54,20 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Sub PriceBox_StoredValuesWithAPoint_AreReadAsDecimals()
+        Using F = Open()
+            File.WriteAllLines(Data("Liste.csv"), {Header, Rows(3).Replace(",", ".")})
+            F.BCargarDatos.PerformClick()
+            Pick(F, 0)
+            Assert.Equal("10", F.TBQte.Text)
+            F.TBDateAct.Text = "01/02/2026" : F.TBValAct.Text = "105"
+            Key(F, Keys.Enter)
+            Assert.Equal(0, Shown)
+            Assert.Equal("105,000", Cell(F, 0, "ValAct"))
+        End Using
+    End Sub
+
+    <Fact>
     Sub SetState_TextThatIsNotANumber_WarnsAndLeavesTheState()
         Using F = Open()
             Pick(F, 1)
