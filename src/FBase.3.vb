@@ -89,7 +89,7 @@ Partial Public Class FBase
         TBValAct.Select()
     End Sub
     Private Sub BMaJTitre_Click(sender As Object, e As EventArgs) Handles BMaJTitre.Click
-        If TBNom.Text = "" Or TBK_Inf.Text = "" Or TBK_Sup.Text = "" Or TBValAch.Text = "" Or TBBourse.Text = "" Or TBDevise.Text = "" Then Exit Sub
+        If IndexActuel < 0 Or TBNom.Text = "" Or TBK_Inf.Text = "" Or TBK_Sup.Text = "" Or TBValAch.Text = "" Or TBBourse.Text = "" Or TBDevise.Text = "" Then Exit Sub
         'Verifie que la valeur de Kinf soit négative
         TBK_Inf.Text = IIf(CDbl(TBK_Inf.Text) < 0, TBK_Inf.Text, -1 * CDbl(TBK_Inf.Text))
         If TBDateAch.Text = "" Then TBDateAch.Text = Now.ToShortDateString

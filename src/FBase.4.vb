@@ -114,11 +114,13 @@ Partial Public Class FBase
     End Sub
     ''' <summary>
     ''' Enter saves and moves to the next row, wrapping to the first. Up and Down move with
-    ''' wrapping. Delete on an empty box removes the row after confirmation. Any other key leaves
-    ''' before the scroll and refresh below.
+    ''' wrapping. Delete on an empty box removes the row after confirmation. Enter and Delete need a
+    ''' selected row, every key a list with rows. Any other key leaves before the scroll and
+    ''' refresh below.
     ''' </summary>
     Private Sub TBValAct_KeyUp(sender As Object, e As KeyEventArgs) Handles TBValAct.KeyUp
-        If e.KeyCode = Keys.Enter Then
+        If DGVLista.Rows.Count = 0 Then Exit Sub
+        If e.KeyCode = Keys.Enter And IndexActuel >= 0 Then
             Dim NewValue As Single = PointVirgule(TBValAct.Text)
             Dim OldValue As Single = PointVirgule(Lista.Rows(IndexActuel).Item("ValAct"))
             If NewValue > 0 And OldValue > 0 And TBDateAct.Text <> String.Empty Then
@@ -152,7 +154,7 @@ Partial Public Class FBase
             Else
                 IndexActuel = 0
             End If
-        ElseIf e.KeyCode = Keys.Delete And TBValAct.Text = String.Empty Then
+        ElseIf e.KeyCode = Keys.Delete And TBValAct.Text = String.Empty And IndexActuel >= 0 Then
             If MessageBox.Show("Supprimer " & Lista.Rows(IndexActuel).Item("Titre") & " ? ", "Attention", MessageBoxButtons.YesNo) = DialogResult.No Then
                 Exit Sub
             End If

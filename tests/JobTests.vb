@@ -30,6 +30,11 @@ Public Class JobTests
                 Assert.Equal(Expected.Item2, Cell(F, Expected.Item1, "LimiteInf"))
                 Assert.Equal("88,00", Cell(F, Expected.Item1, "PrvAchN"))
             Next
+            ' With no row selected there is no title to update.
+            F.BClearDGVSelection.PerformClick()
+            F.TBNom.Text = "Zeta" : F.TBBourse.Text = "Euronext" : F.TBDevise.Text = "EUR" : F.TBValAch.Text = "50" : F.TBK_Inf.Text = "10" : F.TBK_Sup.Text = "20"
+            F.BMaJTitre.PerformClick()
+            Assert.Equal("Alpha", Cell(F, 0, "Titre"))
         End Using
     End Sub
 

@@ -68,6 +68,22 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Sub PriceBox_KeysWithNoTitleSelectedOrNoRows_DoNothing()
+        Using F = Open()
+            F.TBValAct.Text = "100"
+            Key(F, Keys.Enter)
+            F.TBValAct.Text = ""
+            Key(F, Keys.Delete)
+            Assert.Equal(5, F.DGVLista.Rows.Count)
+            Assert.Equal("", F.TBIndex.Text)
+            File.WriteAllLines(Data("Liste.csv"), {Header})
+            F.BCargarDatos.PerformClick()
+            Key(F, Keys.Down)
+            Assert.Equal(0, Shown)
+        End Using
+    End Sub
+
+    <Fact>
     Sub SetState_TextThatIsNotANumber_WarnsAndLeavesTheState()
         Using F = Open()
             Pick(F, 1)
