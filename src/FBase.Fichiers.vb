@@ -1,10 +1,5 @@
 Imports System.IO
-Imports System.Math
-Imports System.Net.Configuration
-Imports System.Runtime.InteropServices.ComTypes
 Imports System.Text
-Imports Microsoft.Win32
-Imports Microsoft.VisualBasic.FileIO
 
 Partial Public Class FBase
     Inherits System.Windows.Forms.Form
