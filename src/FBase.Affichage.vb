@@ -1,5 +1,4 @@
 Partial Public Class FBase
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Shows the status, alert and gain of the current row. A negative index hides them.

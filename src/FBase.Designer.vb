@@ -1,5 +1,4 @@
 Partial Class FBase
-    Inherits System.Windows.Forms.Form
 
     'REMARQUE : la procédure suivante est requise par le Concepteur Windows Form
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.  

@@ -1,5 +1,4 @@
 Partial Class FBase
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents DGVFrFix As System.Windows.Forms.DataGridView
     Friend WithEvents Label20 As System.Windows.Forms.Label

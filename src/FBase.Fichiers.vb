@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Text
 
 Partial Public Class FBase
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' The parameter file names are prefixed with Carpeta in place. This must run only once, or the

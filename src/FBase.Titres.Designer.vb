@@ -1,5 +1,4 @@
 Partial Class FBase
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents BCargarDatos As Button
     Friend WithEvents LNombreFichDatos As Label

@@ -1,7 +1,6 @@
 Option Explicit On
 
 Partial Public Class FBase
-    Inherits System.Windows.Forms.Form
 
     Private Sub BClearDGVSelection_Click(sender As Object, e As EventArgs) Handles BClearDGVSelection.Click
         DGVFrFix.ClearSelection()
