@@ -53,8 +53,8 @@ Partial Public Class FBase
             ' Duplicates are matched on the exact Titre text. Yes hands over to the update
             ' handler on the title found; No returns focus to the name.
             If Lista.Rows(Index)("Titre") = Nom Then
-                If MessageBox.Show("Le titre " & Nom & " existe déjà." & Chr(13) &
-                                "Faire sa mise à jour <Oui> ? " & Chr(13) &
+                If MessageBox.Show("Le titre " & Nom & " existe déjà." & vbCr &
+                                "Faire sa mise à jour <Oui> ? " & vbCr &
                                 "ou corriger l'encodage <Non> ? ", "Attention",
                                 MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
                     IndexActuel = Index
@@ -135,11 +135,11 @@ Partial Public Class FBase
                     Dim Test As String = DTTDevise.Select("Devise = '" & TBDevise.Text & "'")(0)("Devise")
                     Return 1
                 Catch
-                    If MessageBox.Show("Ajouter """ & TBDevise.Text & """ au fichier des paramètres de ""Devise"" ?" & Chr(13) &
-                                       "Si <OUI>, les valeurs ajoutées à ce fichier devront " & Chr(13) &
-                                       "être corrigées pour permettre des évaluations d'achat " & Chr(13) &
-                                       "ou de vente ce titre." & Chr(13) &
-                                       "<Oui> pour enregistrer les nouvelles valeurs," & Chr(13) &
+                    If MessageBox.Show("Ajouter """ & TBDevise.Text & """ au fichier des paramètres de ""Devise"" ?" & vbCr &
+                                       "Si <OUI>, les valeurs ajoutées à ce fichier devront " & vbCr &
+                                       "être corrigées pour permettre des évaluations d'achat " & vbCr &
+                                       "ou de vente ce titre." & vbCr &
+                                       "<Oui> pour enregistrer les nouvelles valeurs," & vbCr &
                                        "<Non> pour corriger l'encodage.", "Attention",
                                 MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then Return 0
                     ' A rate of -1 marks the currency as undefined; AfficheEstimation refuses to
@@ -152,11 +152,11 @@ Partial Public Class FBase
                     Dim Test As String = DTTBourse.Select("Bourses = '" & TBBourse.Text & "'")(0)("Bourses")
                     Return 1
                 Catch
-                    If MessageBox.Show("Ajouter """ & TBBourse.Text & """ au fichier des paramètres de ""Bourse"" ?" & Chr(13) &
-                                       "Si <OUI>, les valeurs ajoutées à ce fichier devront " & Chr(13) &
-                                       "être corrigées pour permettre des évaluations d'achat " & Chr(13) &
-                                       "ou de vente ce titre." & Chr(13) &
-                                       "<Oui> pour enregistrer les nouvelles valeurs," & Chr(13) &
+                    If MessageBox.Show("Ajouter """ & TBBourse.Text & """ au fichier des paramètres de ""Bourse"" ?" & vbCr &
+                                       "Si <OUI>, les valeurs ajoutées à ce fichier devront " & vbCr &
+                                       "être corrigées pour permettre des évaluations d'achat " & vbCr &
+                                       "ou de vente ce titre." & vbCr &
+                                       "<Oui> pour enregistrer les nouvelles valeurs," & vbCr &
                                        "<Non> pour corriger l'encodage.", "Attention",
                                   MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then Return 0
                     ' The new exchange uses the security's currency for its fixed fees. The -1 fee
@@ -172,10 +172,10 @@ Partial Public Class FBase
             Dim NewEtat As Integer = TBEtat.Text
             ' Only values of 0 or above are applied, and only after confirmation. Text that is not
             ' an integer falls into Catch.
-            If NewEtat > -1 AndAlso MessageBox.Show("Les états 1, 2 et 3 sont attribués par le programme" & Chr(13) &
-                                   "lors des mises à jours des cours." & Chr(13) &
-                                   "Le passage à 0 réinitialise les valeurs VMin " & Chr(13) &
-                                   "et VMax à leur valeur initiale (ValAch)." & Chr(13) &
+            If NewEtat > -1 AndAlso MessageBox.Show("Les états 1, 2 et 3 sont attribués par le programme" & vbCr &
+                                   "lors des mises à jours des cours." & vbCr &
+                                   "Le passage à 0 réinitialise les valeurs VMin " & vbCr &
+                                   "et VMax à leur valeur initiale (ValAch)." & vbCr &
                                    "Changer quand même l'état à " & NewEtat & " ? ", "Attention",
                                 MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
                 Lista.Rows(IndexActuel)("Etat") = NewEtat
@@ -186,7 +186,7 @@ Partial Public Class FBase
                 End If
             End If
         Catch
-            MessageBox.Show("La valeur " & TBEtat.Text & " n'est pas valide" & Chr(13) & "Modification ignorée.", "Attention")
+            MessageBox.Show("La valeur " & TBEtat.Text & " n'est pas valide" & vbCr & "Modification ignorée.", "Attention")
         End Try
         Call AfficheData()
         TBValAct.Select()
@@ -372,7 +372,7 @@ Partial Public Class FBase
         LDev1.Text = LDev3.Text
         Dim Cdtitre As Single = CSng(DTTDevise.Select("Devise = '" & Lista.Rows(IndexActuel)("Devise") & "'")(0)("Cours"))
         If Cdtitre < 0 Then
-            MessageBox.Show("Les cours de la devise " & LDev3.Text & Chr(13) & "doit être défini." & Chr(13) & "Impossible de calculer une estimation pour ce titre", "Attention")
+            MessageBox.Show("Les cours de la devise " & LDev3.Text & vbCr & "doit être défini." & vbCr & "Impossible de calculer une estimation pour ce titre", "Attention")
             Exit Sub
         End If
         LDev2.Text = DTRBourse("DevFraisFix")
@@ -420,7 +420,7 @@ Partial Public Class FBase
         End If
         '***************************************************************************
         If FrFix < 0 Then
-            MessageBox.Show("Les frais fixes pour la bourse " & Chr(13) & TBBourseEstimation.Text & " doivent être définis." & Chr(13) & "Impossible de calculer une estimation pour ce titre", "Attention")
+            MessageBox.Show("Les frais fixes pour la bourse " & vbCr & TBBourseEstimation.Text & " doivent être définis." & vbCr & "Impossible de calculer une estimation pour ce titre", "Attention")
             Exit Sub
         End If
         Dim TotalFrFixDev As Single = FrFix
