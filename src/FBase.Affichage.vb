@@ -280,7 +280,6 @@ Partial Public Class FBase
                         cellStyle.BackColor = Color.LightBlue
                         cellStyle.ForeColor = Color.Red
                 End Select
-                cellStyle = Nothing
             Next
         Else
             For I As Integer = 0 To DGVLista.Rows.Count - 1

@@ -564,9 +564,6 @@ Partial Public Class FBase
     Private Function NombreFichero() As String
         Dim DialogoVentana As New OpenFileDialog
         Dim Resultado As String = String.Empty
-        Dim Fichero As String = String.Empty
-
-        Fichero = TBFichDatos.Text
 
         DialogoVentana.Title = "Datos"
         ' Mono matches the patterns case-sensitively, so the lower-case one lists Liste.csv there.

@@ -423,19 +423,11 @@ Partial Public Class FBase
             MessageBox.Show("Les frais fixes pour la bourse " & vbCr & TBBourseEstimation.Text & " doivent être définis." & vbCr & "Impossible de calculer une estimation pour ce titre", "Attention")
             Exit Sub
         End If
-        Dim TotalFrFixDev As Single = FrFix
         '***************************************************************************
-        Dim TTit As Single
+        Dim TTit As Single = TotalTitreDev / Cdtitre
         Dim TotEuTit As Single = ValAch * Qte
         Dim TotalTitreEuro As Single = TotEuTit / Cdtitre
-        If Etat < 0 Then
-            TTit = TotalTitreDev / Cdtitre
-        Else
-            TTit = TotalTitreDev / Cdtitre
-            TotalTitreEuro = TotEuTit / Cdtitre
-        End If
         Dim TotalFrFixEuro As Single = FrFix / CdFrFix
-        Dim ChangeTotFrFix As Single = TotalFrFixEuro
         '***************************************************************************
         Dim CourtageTitre As Single = TTit * pcCourtage
         Dim CourtageTitreEuro As Single = TotalTitreEuro * pcCourtage
@@ -449,13 +441,11 @@ Partial Public Class FBase
             CoutDivTit = TTit * pcChange
             CoutDivTitAch = TotalTitreEuro * pcChange
         End If
-        Dim CoutDivFrFix, TTitDivFrFix As Single
+        Dim CoutDivFrFix As Single
         If CdFrFix = 1 Then
             CoutDivFrFix = 0
-            TTitDivFrFix = 0
         Else
             CoutDivFrFix = TotalFrFixEuro * pcChange
-            TTitDivFrFix = ChangeTotFrFix * pcChange
         End If
 
         '***************************************************************************
@@ -464,7 +454,7 @@ Partial Public Class FBase
         TBTotalTitreDev.Text = String.Format("{0:0.00}", TotalTitreDev)
         TBTotalTitreEuro.Text = String.Format("{0:0.00}", TTit)
         TBTotalFrFixEuro.Text = String.Format("{0:0.00}", TotalFrFixEuro)
-        TBTotalFrFixDev.Text = String.Format("{0:0.00}", TotalFrFixDev)
+        TBTotalFrFixDev.Text = String.Format("{0:0.00}", FrFix)
         TBCoutChangeFrFix.Text = String.Format("{0:0.00}", CoutDivFrFix)
         TBCoutChangeTitre.Text = String.Format("{0:0.00}", CoutDivTit)
         TBCourtageTitreEuro.Text = String.Format("{0:0.00}", CourtageTitre)
@@ -475,7 +465,7 @@ Partial Public Class FBase
         TBTauxCourtage.Text = String.Format("{0:0.00%}", pcCourtage)
         '***************************************************************************
         TotalAuxFrFix = TotalFrFixEuro + CoutDivFrFix + CoutDivTit + CourtageTitre + FraisSuppl
-        TotalAuxAchat = ChangeTotFrFix + TTitDivFrFix + CoutDivTitAch + CourtageTitreEuro + FraisSuppl
+        TotalAuxAchat = TotalFrFixEuro + CoutDivFrFix + CoutDivTitAch + CourtageTitreEuro + FraisSuppl
         '***************************************************************************
         If Etat < 0 Then
             Net = TTit + TotalAuxFrFix
