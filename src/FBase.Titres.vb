@@ -424,13 +424,13 @@ Partial Public Class FBase
             Exit Sub
         End If
         '***************************************************************************
-        Dim TTit As Single = TotalTitreDev / Cdtitre
-        Dim TotEuTit As Single = ValAch * Qte
-        Dim TotalTitreEuro As Single = TotEuTit / Cdtitre
+        Dim TotalTitreEuro As Single = TotalTitreDev / Cdtitre
+        Dim TotalTitreAchDev As Single = ValAch * Qte
+        Dim TotalTitreAchEuro As Single = TotalTitreAchDev / Cdtitre
         Dim TotalFrFixEuro As Single = FrFix / CdFrFix
         '***************************************************************************
-        Dim CourtageTitre As Single = TTit * pcCourtage
-        Dim CourtageTitreEuro As Single = TotalTitreEuro * pcCourtage
+        Dim CourtageTitre As Single = TotalTitreEuro * pcCourtage
+        Dim CourtageTitreAch As Single = TotalTitreAchEuro * pcCourtage
         '***************************************************************************
         Dim CoutDivTit, CoutDivTitAch As Single
         ' A rate of exactly 1 means no conversion, so no exchange cost is charged.
@@ -438,8 +438,8 @@ Partial Public Class FBase
             CoutDivTit = 0
             CoutDivTitAch = 0
         Else
-            CoutDivTit = TTit * pcChange
-            CoutDivTitAch = TotalTitreEuro * pcChange
+            CoutDivTit = TotalTitreEuro * pcChange
+            CoutDivTitAch = TotalTitreAchEuro * pcChange
         End If
         Dim CoutDivFrFix As Single
         If CdFrFix = 1 Then
@@ -452,7 +452,7 @@ Partial Public Class FBase
         TBValeur.Text = String.Format("{0:0.00}", TotalTitreDev)
         '***************************************************************************
         TBTotalTitreDev.Text = String.Format("{0:0.00}", TotalTitreDev)
-        TBTotalTitreEuro.Text = String.Format("{0:0.00}", TTit)
+        TBTotalTitreEuro.Text = String.Format("{0:0.00}", TotalTitreEuro)
         TBTotalFrFixEuro.Text = String.Format("{0:0.00}", TotalFrFixEuro)
         TBTotalFrFixDev.Text = String.Format("{0:0.00}", FrFix)
         TBCoutChangeFrFix.Text = String.Format("{0:0.00}", CoutDivFrFix)
@@ -465,15 +465,15 @@ Partial Public Class FBase
         TBTauxCourtage.Text = String.Format("{0:0.00%}", pcCourtage)
         '***************************************************************************
         TotalAuxFrFix = TotalFrFixEuro + CoutDivFrFix + CoutDivTit + CourtageTitre + FraisSuppl
-        TotalAuxAchat = TotalFrFixEuro + CoutDivFrFix + CoutDivTitAch + CourtageTitreEuro + FraisSuppl
+        TotalAuxAchat = TotalFrFixEuro + CoutDivFrFix + CoutDivTitAch + CourtageTitreAch + FraisSuppl
         '***************************************************************************
         If Etat < 0 Then
-            Net = TTit + TotalAuxFrFix
+            Net = TotalTitreEuro + TotalAuxFrFix
             TBNet.ForeColor = Color.Red
         Else
             TBNet.ForeColor = Color.Blue
-            Net = TTit - TotalAuxFrFix
-            TotalAchat = TotalTitreEuro + TotalAuxAchat
+            Net = TotalTitreEuro - TotalAuxFrFix
+            TotalAchat = TotalTitreAchEuro + TotalAuxAchat
             Benef = Net - TotalAchat
             If Benef < 0 Then
                 TBProfit.ForeColor = Color.Red
