@@ -227,10 +227,10 @@ Partial Public Class FBase
     ''' String on the way.
     ''' </summary>
     Private Sub TriAlphaNumSurColonne(C As Integer, Sens As Boolean) ''Si sens = True = croissant
-        Dim Standby As Boolean = True
+        Dim Inversion As Boolean = True
         Dim RowTemp As String
-        While Standby
-            Standby = False
+        While Inversion
+            Inversion = False
             For I As Integer = 0 To Lista.Rows.Count - 2
                 If (Sens AndAlso Lista.Rows(I).Item(C) > Lista.Rows(I + 1).Item(C)) _
                     OrElse (Not Sens AndAlso Lista.Rows(I).Item(C) < Lista.Rows(I + 1).Item(C)) Then  ''inverser les rangs
@@ -239,7 +239,7 @@ Partial Public Class FBase
                         Lista.Rows(I).Item(J) = Lista.Rows(I + 1).Item(J)
                         Lista.Rows(I + 1).Item(J) = RowTemp
                     Next
-                    Standby = True
+                    Inversion = True
                 End If
             Next
         End While
