@@ -239,8 +239,8 @@ Partial Public Class FBase
         ' The parameter tables are Nothing when their files were missing at load: there is nothing
         ' of theirs to write.
         If DTTBourse Is Nothing Then ExisteModif = False : Exit Sub
-        ' A row that DGVFrFix_CellEnter adds stays pending until the grid leaves it, and empty when
-        ' the new-row line was only passed through: commit it and drop the empty ones.
+        ' A row that DGVParametres_CellEnter adds stays pending until the grid leaves it, and empty
+        ' when the new-row line was only passed through: commit it and drop the empty ones.
         For Each Table In {DTTBourse, DTTCourtier, DTTDevise}
             BindingContext(Table).EndCurrentEdit()
             For Each Row In Table.Select().Where(Function(R) R.ItemArray.All(Function(V) IsDBNull(V)))
@@ -309,7 +309,7 @@ Partial Public Class FBase
         BClearDGVSelection_Click(Me, Nothing)
     End Sub
 
-    Private Sub DGVFrFix_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DGVFrFix.CellEnter, DGVFrVar.CellEnter, DGVDev.CellEnter
+    Private Sub DGVParametres_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DGVFrFix.CellEnter, DGVFrVar.CellEnter, DGVDev.CellEnter
         ' Mono's own new-row code cancels a row typed in the new-row line, or ends the program: the
         ' table's new row is added here instead and the grid rebuilt on it.
         Dim Gestion As CurrencyManager = BindingContext(sender.DataSource)
