@@ -1,4 +1,4 @@
-Public Class MendTests
+Public Class ListTests
     <Fact>
     Sub Ajouter_ExistingTitleWithNothingSelected_YesUpdatesIt_NoLeavesAll()
         Using F = Open()
